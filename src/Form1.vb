@@ -229,7 +229,7 @@ Public Class Form1
             End If
 
             ' This runs on every file, after the filters, watermark and resize.
-            SetDemoStamp.Apply(TempFile)
+            SetDemoStamp.SetDemoStampToPicture(TempFile)
 
             ' Only saving is guarded. A file that fails to save is skipped and the loop goes on,
             ' while a failure in loading or filtering ends the whole run.
@@ -241,7 +241,7 @@ Public Class Form1
                 ' becomes photo.jpg in the destination folder. Sources with the same base name
                 ' from different folders write to the same target, and the later one replaces the
                 ' earlier.
-                TempFile.Save(TextBoxDestinationFolder.Text + "\" + NewFile, File_extension_function)
+                TempFile.Save(Path.Combine(TextBoxDestinationFolder.Text, NewFile), File_extension_function)
             Catch ex As Exception
 
             End Try
