@@ -177,11 +177,13 @@ Public Class Form1
 
             Dim TempFile As Image = Image.FromFile(File)
 
+            ' Temperature, contrast, brightness and blur run in this order, each replacing TempFile
+            ' with its result. A zero value skips that filter.
             If Not FilterTemperatureValue = 0 Then
+                Dim TempTemperature As New FilterTemperature
+                TempFile = TempTemperature.Process(TempFile, FilterTemperatureValue)
             End If
 
-            ' Contrast, brightness and blur run in this order, each replacing TempFile with its
-            ' result. A zero value skips that filter.
             If Not FilterContrastValue = 0 Then
                 Dim TempContrast As New FilterContrast
                 TempFile = TempContrast.Process(TempFile, FilterContrastValue)
@@ -260,7 +262,7 @@ Public Class Form1
 #End Region
 #Region "Resize"
 
-    Private Sub TrackBarResizeProcents_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBarResizeProcents.Scroll
+    Private Sub TrackBarResizeProcents_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBarResizeProcents.Scroll, TrackBarResizeProcents.ValueChanged
         TextBoxResizeProcents.Text = TrackBarResizeProcents.Value
         ResizePercent = TrackBarResizeProcents.Value
     End Sub
@@ -272,8 +274,8 @@ Public Class Form1
                 TextBoxResizeProcents.Text = 100
                 TrackBarResizeProcents.Value = 100
             Else
-                ' Setting Value from code does not raise Scroll, so ResizePercent follows only
-                ' moves of the slider itself.
+                ' Setting Value raises ValueChanged, which TrackBarResizeProcents_Scroll also
+                ' handles, so ResizePercent follows the typed value too.
                 TrackBarResizeProcents.Value = CInt(TextBoxResizeProcents.Text)
             End If
         Else
@@ -309,22 +311,22 @@ Public Class Form1
 #End Region
 #Region "Correction"
 
-    Private Sub TrackBarBrightness_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBarBrightness.Scroll
+    Private Sub TrackBarBrightness_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBarBrightness.Scroll, TrackBarBrightness.ValueChanged
         TextBoxBrightness.Text = TrackBarBrightness.Value
         FilterBrightnessValue = TrackBarBrightness.Value
     End Sub
 
-    Private Sub TrackBarContrast_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBarContrast.Scroll
+    Private Sub TrackBarContrast_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBarContrast.Scroll, TrackBarContrast.ValueChanged
         TextBoxContrast.Text = TrackBarContrast.Value
         FilterContrastValue = TrackBarContrast.Value
     End Sub
 
-    Private Sub TrackBarTemperature_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBarTemperature.Scroll
+    Private Sub TrackBarTemperature_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBarTemperature.Scroll, TrackBarTemperature.ValueChanged
         TextBoxTemperature.Text = TrackBarTemperature.Value
         FilterTemperatureValue = TrackBarTemperature.Value
     End Sub
 
-    Private Sub TrackBarBlur_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBarBlur.Scroll
+    Private Sub TrackBarBlur_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBarBlur.Scroll, TrackBarBlur.ValueChanged
         TextBoxBlur.Text = TrackBarBlur.Value
         ' The slider runs 0 to 100 and is divided by ten into an Integer with banker's rounding,
         ' e.g. 25 gives 2, 35 gives 4, and 1 to 5 give 0. Blur therefore stays off until the

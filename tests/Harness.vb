@@ -32,12 +32,13 @@ Friend Class Harness
     End Function
 
     ''' <summary>
-    ''' Writes a PNG filled with one colour and returns its path.
+    ''' Writes a PNG filled with one colour, or with another in its right half, and returns its path.
     ''' </summary>
-    Public Function Picture(name As String, fill As Color, Optional width As Integer = 400, Optional height As Integer = 300) As String
+    Public Function Picture(name As String, fill As Color, Optional width As Integer = 400, Optional height As Integer = 300, Optional right As Color? = Nothing) As String
         Dim file As String = Path.Combine(Folder, name)
         Using b As New Bitmap(width, height), g As Graphics = Graphics.FromImage(b)
             g.Clear(fill)
+            If right.HasValue Then g.FillRectangle(New SolidBrush(right.Value), width \ 2, 0, width - width \ 2, height)
             b.Save(file, Imaging.ImageFormat.Png)
         End Using
         Return file

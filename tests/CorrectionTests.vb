@@ -1,0 +1,68 @@
+''' <summary>
+''' Resize and corrections typed into Form1's boxes, checked on the file Convert writes.
+''' </summary>
+Public Class CorrectionTests
+
+    Private Shared ReadOnly Grey As Color = Color.FromArgb(100, 100, 100)
+
+    <Fact>
+    Public Sub PercentTypedInItsBoxResizesTheOutput()
+        Using h As New Harness
+            h.Form.TextBoxResizeProcents.Text = "50"
+            Assert.Equal(New Size(200, 150), h.ConvertOne(h.Picture("p.png", Grey)).Size)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PixelSizeResizesTheOutput()
+        Using h As New Harness
+            h.Form.RadioButtonResizeInPixels.Checked = True
+            h.Form.TextBoxResizePixelsWidth.Text = "120"
+            h.Form.TextBoxResizePixelsHeight.Text = "90"
+            Assert.Equal(New Size(120, 90), h.ConvertOne(h.Picture("p.png", Grey)).Size)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TypedBrightnessLightensTheOutput()
+        Using h As New Harness
+            h.Form.TextBoxBrightness.Text = "50"
+            ' 50 adds half of full scale: 100 + 127.5.
+            Assert.InRange(h.ConvertOne(h.Picture("p.png", Grey)).GetPixel(390, 290).R, 225, 230)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TypedContrastSpreadsTheOutput()
+        Using h As New Harness
+            h.Form.TextBoxContrast.Text = "50"
+            ' 50 scales the distance from mid grey by 2.25: 100 becomes 66.
+            Assert.InRange(h.ConvertOne(h.Picture("p.png", Grey)).GetPixel(390, 290).R, 65, 67)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TemperatureWarmsAndCoolsTheOutput()
+        Using h As New Harness
+            h.Form.TextBoxTemperature.Text = "60"
+            Dim warm As Color = h.ConvertOne(h.Picture("warm.png", Grey)).GetPixel(390, 290)
+            h.Form.TextBoxTemperature.Text = "-60"
+            Dim cool As Color = h.ConvertOne(h.Picture("cool.png", Grey)).GetPixel(390, 290)
+
+            Assert.True(warm.R > 240 AndAlso warm.G = 100 AndAlso warm.B = 0, warm.ToString())
+            Assert.True(cool.R = 0 AndAlso cool.G = 100 AndAlso cool.B > 240, cool.ToString())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TypedBlurSoftensAnEdgeInTheOutput()
+        Using h As New Harness
+            h.Form.TextBoxBlur.Text = "50"
+            Dim b As Bitmap = h.ConvertOne(h.Picture("p.png", Color.Black, right:=Color.White))
+            ' The edge lies between columns 199 and 200; radius 5 mixes both sides.
+            Assert.InRange(b.GetPixel(199, 290).R, 60, 127)
+            Assert.InRange(b.GetPixel(200, 290).R, 128, 195)
+            Assert.Equal(0, b.GetPixel(150, 290).R)
+        End Using
+    End Sub
+End Class
