@@ -394,12 +394,15 @@ Public Class Form1
     Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
         If RadioButton2.Checked = True Then
             WatermarkType = False
-            ' Text and font are captured only when text mode is switched on. Later edits of the
-            ' text box are not picked up until the option is selected again, but the font button
-            ' updates the font directly.
+            ' Text and font are captured when text mode is switched on. Later edits of the text
+            ' box and the font button hand their changes on directly.
             WatermarkText = TextBoxWatermarkText.Text
             WatermarkFont = FontDialogWatermarkFont.Font
         End If
+    End Sub
+
+    Private Sub TextBoxWatermarkText_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxWatermarkText.TextChanged
+        WatermarkText = TextBoxWatermarkText.Text
     End Sub
 
     Private Sub ButtonWatermarkSelectImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonWatermarkSelectImage.Click

@@ -54,6 +54,13 @@ Friend Class Harness
     End Sub
 
     ''' <summary>
+    ''' Sets a field of Form1 as its dialog does on OK.
+    ''' </summary>
+    Public Sub SetField(name As String, value As Object)
+        GetType(Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Form, value)
+    End Sub
+
+    ''' <summary>
     ''' Clicks Convert with an "out" folder as the destination, waits for the run and returns the folder.
     ''' </summary>
     Public Function Convert() As String
