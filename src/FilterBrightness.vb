@@ -1,30 +1,25 @@
 Public Class FilterBrightness
     Function Process(ByVal InstImage As Image, ByVal Brightness As Single) As Image
 
-        ' Turns the percentage into a color-matrix offset that is added to red, green and blue.
-        ' For example, 50 becomes 0.5.
-        Brightness /= 100
-        Dim Grafik As Graphics = Graphics.FromImage(InstImage)
-        Dim Rec As New Rectangle(0, 0, InstImage.Width, InstImage.Height)
-        Grafik.DrawImage(InstImage, Rec)
+        ' Turns the percentage into an offset of the full range that is added to red, green and
+        ' blue. For example, 50 becomes 127.5.
+        Brightness = Brightness / 100 * 255
 
-        Dim Matrix As Imaging.ColorMatrix
-        Dim ColorMatrix As Single()() = { _
-            New Single() {1, 0, 0, 0, 0}, _
-            New Single() {0, 1, 0, 0, 0}, _
-            New Single() {0, 0, 1, 0, 0}, _
-            New Single() {0, 0, 0, 1, 0}, _
-            New Single() {Brightness, Brightness, Brightness, 0, 1} _
-        }
-        Matrix = New Imaging.ColorMatrix(ColorMatrix)
+        ' Works on a copy, so the passed image is left unchanged.
+        Dim InstFilter As Bitmap = New Bitmap(InstImage)
+        Dim ResultData As System.Drawing.Imaging.BitmapData = InstFilter.LockBits(New Rectangle(0, 0, InstFilter.Width, InstFilter.Height), Drawing.Imaging.ImageLockMode.ReadWrite, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
 
-        Dim Attributes As New System.Drawing.Imaging.ImageAttributes
-        Attributes.SetColorMatrix(Matrix, System.Drawing.Imaging.ColorMatrixFlag.Default, Imaging.ColorAdjustType.Bitmap)
+        Dim Ergebnis(4 * InstFilter.Width * InstFilter.Height - 1) As Byte
+        Runtime.InteropServices.Marshal.Copy(ResultData.Scan0, Ergebnis, 0, Ergebnis.Length)
 
-        ' Redraws the image onto itself through the matrix, so the passed image itself is changed
-        ' and returned.
-        Grafik.DrawImage(InstImage, Rec, 0, 0, InstImage.Width, InstImage.Height, GraphicsUnit.Pixel, Attributes)
+        ' Format32bppArgb stores blue, green, red and alpha, so alpha, byte 3 of each pixel, is left
+        ' as it is. Results are clamped to 0..255.
+        For i As Integer = 0 To Ergebnis.Length - 1
+            If i Mod 4 <> 3 Then Ergebnis(i) = CByte(Math.Min(Math.Max(Ergebnis(i) + Brightness, 0), 255))
+        Next
 
-        Return InstImage
+        Runtime.InteropServices.Marshal.Copy(Ergebnis, 0, ResultData.Scan0, Ergebnis.Length)
+        InstFilter.UnlockBits(ResultData)
+        Return InstFilter
     End Function
 End Class

@@ -18,7 +18,8 @@ Public Class FilterResizePercent
         ' A 24bpp result has no alpha, so source transparency is lost.
         Dim newBM As New Bitmap(wid2, hgt2, Imaging.PixelFormat.Format24bppRgb)
 
-        newBM.SetResolution(InstImage.HorizontalResolution, InstImage.VerticalResolution)
+        ' A picture made in memory may report no resolution, which SetResolution refuses.
+        If InstImage.HorizontalResolution > 0 AndAlso InstImage.VerticalResolution > 0 Then newBM.SetResolution(InstImage.HorizontalResolution, InstImage.VerticalResolution)
         Dim G2 As Graphics = Graphics.FromImage(newBM)
         G2.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
 

@@ -10,6 +10,9 @@ Public Class CorrectionTests
         Using h As New Harness
             h.Form.TextBoxResizeProcents.Text = "50"
             Assert.Equal(New Size(200, 150), h.ConvertOne(h.Picture("p.png", Grey)).Size)
+            ' A corrected picture is made in memory and reports no resolution.
+            h.Form.TextBoxContrast.Text = "20"
+            Assert.Equal(New Size(200, 150), h.ConvertOne(h.Picture("corrected.png", Grey)).Size)
         End Using
     End Sub
 
@@ -24,11 +27,16 @@ Public Class CorrectionTests
     End Sub
 
     <Fact>
-    Public Sub TypedBrightnessLightensTheOutput()
+    Public Sub TypedBrightnessLightensAndDarkensTheOutput()
         Using h As New Harness
             h.Form.TextBoxBrightness.Text = "50"
             ' 50 adds half of full scale: 100 + 127.5.
-            Assert.InRange(h.ConvertOne(h.Picture("p.png", Grey)).GetPixel(390, 290).R, 225, 230)
+            Assert.InRange(h.ConvertOne(h.Picture("light.png", Grey)).GetPixel(390, 290).R, 225, 230)
+            ' -40 takes 102 away: grey 100 is clamped to 0 and grey 200 becomes 98.
+            h.Form.TextBoxBrightness.Text = "-40"
+            Dim dark As Bitmap = h.ConvertOne(h.Picture("dark.png", Grey, right:=Color.FromArgb(200, 200, 200)))
+            Assert.Equal(Color.FromArgb(0, 0, 0).ToArgb(), dark.GetPixel(100, 290).ToArgb())
+            Assert.Equal(Color.FromArgb(98, 98, 98).ToArgb(), dark.GetPixel(390, 290).ToArgb())
         End Using
     End Sub
 
