@@ -12,7 +12,7 @@ Public Class FilterTemperature
         Dim Offset As Double = Value / 100 * 255
 
         ' Format32bppArgb stores blue, green, red and alpha, so blue is byte 0 and red byte 2 of
-        ' each pixel. Results are clamped, as a colour matrix would clamp them.
+        ' each pixel. Results are clamped to 0..255.
         For i As Integer = 0 To Ergebnis.Length - 1 Step 4
             Ergebnis(i) = CByte(Math.Min(Math.Max(Ergebnis(i) - Offset, 0), 255))
             Ergebnis(i + 2) = CByte(Math.Min(Math.Max(Ergebnis(i + 2) + Offset, 0), 255))
