@@ -13,7 +13,7 @@ Public Class FilterContrast
 
             Dim Temp As Double
             ' Value 50 gives ((50 + 100) / 100)^2 = 2.25. Value -100 gives 0, which turns every
-            ' byte into mid grey.
+            ' colour byte into mid grey.
             Dim Contrast As Double = Value + 100
 
             Contrast /= 100
@@ -21,6 +21,8 @@ Public Class FilterContrast
             Contrast = Math.Pow(Contrast, 2)
 
             For i As Integer = 0 To Ergebnis.Length - 1
+                ' Byte 3 of each pixel is alpha, which keeps its value.
+                If i Mod 4 = 3 Then Continue For
 
                 Temp = (CDbl(Ergebnis(i))) / 255
                 Temp -= 0.5

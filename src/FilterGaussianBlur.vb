@@ -69,13 +69,15 @@ Public Class FilterGaussianBlur
                 Dim sumR As Long = 0
                 Dim sumG As Long = 0
                 Dim sumB As Long = 0
+                ' The weight of the taps inside the row, so a pixel near the edge keeps its level.
+                Dim weight As Integer = totalWeight
 
                 For i As Integer = -radius To radius
 
                     ' handle the edge pixel
                     Dim pixelIndex As Integer = x + i
-                    ' Taps outside the row are skipped, but the sum is still divided by the full
-                    ' total. At x = 0 with radius 2, 5 of the 16 parts are missing.
+                    ' Taps outside the row are skipped and their weight is taken from the total.
+                    ' At x = 0 with radius 2, the sum is divided by 11 of the 16 parts.
                     If Not (pixelIndex < 0 OrElse pixelIndex >= width) Then
 
                         ' get the pixel and the weight
@@ -91,11 +93,13 @@ Public Class FilterGaussianBlur
                         sumR += w * r
                         sumG += w * g
                         sumB += w * b
+                    Else
+                        weight -= weights(i + radius)
                     End If
                 Next
 
                 'copy the resulting color and set as outPixel
-                outPixels(x * height + y) = CInt(sumA \ totalWeight) << 24 Or CInt(sumR \ totalWeight) << 16 Or CInt(sumG \ totalWeight) << 8 Or CInt(sumB \ totalWeight)
+                outPixels(x * height + y) = CInt(sumA \ weight) << 24 Or CInt(sumR \ weight) << 16 Or CInt(sumG \ weight) << 8 Or CInt(sumB \ weight)
 
             Next x
         Next y

@@ -46,6 +46,9 @@ Public Class CorrectionTests
             h.Form.TextBoxContrast.Text = "50"
             ' 50 scales the distance from mid grey by 2.25: 100 becomes 66.
             Assert.InRange(h.ConvertOne(h.Picture("p.png", Grey)).GetPixel(390, 290).R, 65, 67)
+            ' -50 scales it by 0.25 and leaves the picture opaque: 100 becomes 121.
+            h.Form.TextBoxContrast.Text = "-50"
+            Assert.Equal(Color.FromArgb(121, 121, 121).ToArgb(), h.ConvertOne(h.Picture("flat.png", Grey)).GetPixel(390, 290).ToArgb())
         End Using
     End Sub
 
@@ -71,6 +74,8 @@ Public Class CorrectionTests
             Assert.InRange(b.GetPixel(199, 290).R, 60, 127)
             Assert.InRange(b.GetPixel(200, 290).R, 128, 195)
             Assert.Equal(0, b.GetPixel(150, 290).R)
+            ' Near the border only the taps inside count, so the white corner stays opaque white.
+            Assert.Equal(Color.White.ToArgb(), b.GetPixel(399, 299).ToArgb())
         End Using
     End Sub
 End Class

@@ -19,7 +19,7 @@ Public Class FilterTests
     End Sub
 
     <Fact>
-    Public Sub BlurWeighsByPascalsRowLosesTapsPastTheEdgeAndRefusesRadiusBelowOne()
+    Public Sub BlurWeighsByPascalsRowKeepsTheLevelAtTheEdgeAndRefusesRadiusBelowOne()
         ' One white column in black: radius 2 spreads it as 1, 4, 6, 4, 1 sixteenths.
         Dim stripe As Bitmap = Filled(9, 9, Color.Black)
         For y As Integer = 0 To 8
@@ -28,11 +28,10 @@ Public Class FilterTests
         Dim blurred As Bitmap = New FilterGaussianBlur().Process(stripe, 2)
         Assert.Equal({0, 15, 63, 95, 63, 15, 0}, Enumerable.Range(1, 7).Select(Function(x) CInt(blurred.GetPixel(x, 4).R)))
 
-        ' Taps past the edge are dropped but the total still divides: radius 1 keeps 3 of 4 parts.
+        ' Taps past the edge are dropped with their weight, so an even picture stays opaque white.
         Dim edges As Bitmap = New FilterGaussianBlur().Process(Filled(5, 5, Color.White), 1)
-        Assert.Equal(255, edges.GetPixel(2, 2).A)
-        Assert.Equal(191, edges.GetPixel(0, 2).A)
-        Assert.Equal(143, edges.GetPixel(0, 0).A)
+        Assert.Equal(Color.White.ToArgb(), edges.GetPixel(0, 2).ToArgb())
+        Assert.Equal(Color.White.ToArgb(), edges.GetPixel(0, 0).ToArgb())
 
         Assert.Throws(Of ArgumentOutOfRangeException)(Function() New FilterGaussianBlur().Process(stripe, 0))
     End Sub
