@@ -176,6 +176,8 @@ Public Class Form1
             BackgroundWorker1.ReportProgress(CInt(CDbl(b) / CDbl(ListOfFiles.Count) * 100))
 
             Dim TempFile As Image = Image.FromFile(File)
+            ' Kept so that the source file is released once the picture has been saved.
+            Dim SourceImage As Image = TempFile
 
             ' Temperature, contrast, brightness and blur run in this order, each replacing TempFile
             ' with its result. A zero value skips that filter.
@@ -247,6 +249,8 @@ Public Class Form1
             Catch ex As Exception
 
             End Try
+            SourceImage.Dispose()
+            TempFile.Dispose()
         Next
     End Sub
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged

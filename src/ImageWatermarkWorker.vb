@@ -95,7 +95,7 @@ Public Class ImageWatermarkWorker
         ' parameter; PerformWatermarking passes the same string for both. Ceiling stops the last
         ' pixel column being clipped, e.g. 123.4 becomes 124.
         bmpWatermarkTemp = New Bitmap(CInt(Math.Ceiling(gdGraphicsDevice.MeasureString(WatermarkText, WatermarkFont).Width)), CInt(Math.Ceiling(gdGraphicsDevice.MeasureString(WatermarkText, WatermarkFont).Height)))
-        gdGraphicsDevice = Nothing
+        gdGraphicsDevice.Dispose()
         gdGraphicsDevice = Graphics.FromImage(bmpWatermarkTemp)
 
         ' AddWatermark treats any pixel with alpha above 0 as fully covered, so antialiased edges
@@ -108,9 +108,9 @@ Public Class ImageWatermarkWorker
         Dim bmpWatermarkedBitmap As Bitmap
         bmpWatermarkedBitmap = AddWatermark(bmpOriginalBitmap, bmpWatermarkTemp, Location)
 
-        bmpOriginalBitmap = Nothing
-        bmpWatermarkTemp = Nothing
-        gdGraphicsDevice = Nothing
+        bmpOriginalBitmap.Dispose()
+        gdGraphicsDevice.Dispose()
+        bmpWatermarkTemp.Dispose()
 
         Return bmpWatermarkedBitmap
 
@@ -128,8 +128,8 @@ Public Class ImageWatermarkWorker
         Dim bmpWatermarkedBitmap As Bitmap
         bmpWatermarkedBitmap = AddWatermark(bmpOriginalBitmap, bmpWatermarkTemp, Location)
 
-        bmpOriginalBitmap = Nothing
-        bmpWatermarkTemp = Nothing
+        bmpOriginalBitmap.Dispose()
+        bmpWatermarkTemp.Dispose()
 
         Return bmpWatermarkedBitmap
 
@@ -154,7 +154,7 @@ Public Class ImageWatermarkWorker
 
         ' Working on a new copy leaves the loaded picture unmodified. New Bitmap gives a
         ' non-indexed bitmap, so SetPixel does not fail on palette images.
-        bmpNewImage = New Bitmap(CType(OriginalImage.Clone(), System.Drawing.Bitmap))
+        bmpNewImage = New Bitmap(OriginalImage)
 
         ' A full-size transparent canvas lets the watermark be drawn at the same offset, so its
         ' pixels share the picture's coordinates.
@@ -234,8 +234,8 @@ Public Class ImageWatermarkWorker
         ' cleanup 
         WatermarkImage = Nothing
         OriginalImage = Nothing
-        bmpWatermarkTempImage = Nothing
-        gdGraphicsDevice = Nothing
+        gdGraphicsDevice.Dispose()
+        bmpWatermarkTempImage.Dispose()
 
         Return bmpNewImage
 
