@@ -18,7 +18,7 @@ Public Class FilterResizePixel
         Dim srcStr As Integer
         Dim srcScan0 As IntPtr
 
-        Dim nPixel As Byte
+        Dim nAlpha As Byte
 
         b = New Bitmap(nWidth, nHeight, Imaging.PixelFormat.Format32bppArgb)
         Dim bmd2 As Imaging.BitmapData
@@ -61,13 +61,13 @@ Public Class FilterResizePixel
                     g = bp(pSrc + 1)
                     r = bp(pSrc + 2)
 
-                    nPixel = bp(pSrc + 3)
+                    nAlpha = bp(pSrc + 3)
 
                     p = Y2 * Str + X2 * 4
                     bc(p) = blue
                     bc(p + 1) = g
                     bc(p + 2) = r
-                    bc(p + 3) = nPixel
+                    bc(p + 3) = nAlpha
 
                 Next
             Next
@@ -79,13 +79,13 @@ Public Class FilterResizePixel
             Return b
         Else
 
-            Dim Nymker(0 To 4) As Integer
-            Dim Red(0 To 4) As Integer
-            Dim Green(0 To 4) As Integer
             Dim BlueArr(0 To 4) As Integer
+            Dim GreenArr(0 To 4) As Integer
+            Dim RedArr(0 To 4) As Integer
+            Dim AlphaArr(0 To 4) As Integer
             Dim X1, X1b As Integer
             Dim Y1, Y1b As Integer
-            Dim tR, tB, tG, tNim As Byte
+            Dim tRed, tLower, tGreen, tBlue, tAlpha As Byte
             Dim A, B1 As Double
 
             For X2 = 0 To b.Width - 1
@@ -108,56 +108,54 @@ Public Class FilterResizePixel
                     B1 = nY - Y1
 
                     pSrc = Y1 * srcStr + X1 * 4
-                    ' Nymker, Red, Green and BlueArr hold byte offsets 0 to 3. Each result goes
-                    ' back at the same offset, so the channels keep their positions.
-                    Nymker(0) = bp(pSrc)
-                    Red(0) = bp(pSrc + 1)
-                    Green(0) = bp(pSrc + 2)
-                    BlueArr(0) = bp(pSrc + 3)
+                    ' BlueArr, GreenArr, RedArr and AlphaArr hold byte offsets 0 to 3. Each result
+                    ' goes back at the same offset, so the channels keep their positions.
+                    BlueArr(0) = bp(pSrc)
+                    GreenArr(0) = bp(pSrc + 1)
+                    RedArr(0) = bp(pSrc + 2)
+                    AlphaArr(0) = bp(pSrc + 3)
 
                     pSrc = Y1 * srcStr + X1b * 4
-                    Nymker(1) = bp(pSrc)
-                    Red(1) = bp(pSrc + 1)
-                    Green(1) = bp(pSrc + 2)
-                    BlueArr(1) = bp(pSrc + 3)
+                    BlueArr(1) = bp(pSrc)
+                    GreenArr(1) = bp(pSrc + 1)
+                    RedArr(1) = bp(pSrc + 2)
+                    AlphaArr(1) = bp(pSrc + 3)
 
                     pSrc = Y1b * srcStr + X1 * 4
-                    Nymker(2) = bp(pSrc)
-                    Red(2) = bp(pSrc + 1)
-                    Green(2) = bp(pSrc + 2)
-                    BlueArr(2) = bp(pSrc + 3)
+                    BlueArr(2) = bp(pSrc)
+                    GreenArr(2) = bp(pSrc + 1)
+                    RedArr(2) = bp(pSrc + 2)
+                    AlphaArr(2) = bp(pSrc + 3)
 
                     pSrc = Y1b * srcStr + X1b * 4
-                    Nymker(3) = bp(pSrc)
-                    Red(3) = bp(pSrc + 1)
-                    Green(3) = bp(pSrc + 2)
-                    BlueArr(3) = bp(pSrc + 3)
+                    BlueArr(3) = bp(pSrc)
+                    GreenArr(3) = bp(pSrc + 1)
+                    RedArr(3) = bp(pSrc + 2)
+                    AlphaArr(3) = bp(pSrc + 3)
 
                     ' Each result is a weighted mean of bytes, so it stays between 0 and 255 when
                     ' converted to Byte.
-                    tNim = CType(((1 - A) * Nymker(0) + A * Nymker(1)), Byte)
-                    tB = CType(((1 - A) * Nymker(2) + A * Nymker(3)), Byte)
-                    tNim = CType(((1 - B1) * tNim + B1 * tB), Byte)
+                    tBlue = CType(((1 - A) * BlueArr(0) + A * BlueArr(1)), Byte)
+                    tLower = CType(((1 - A) * BlueArr(2) + A * BlueArr(3)), Byte)
+                    tBlue = CType(((1 - B1) * tBlue + B1 * tLower), Byte)
 
-                    tR = CType(((1 - A) * Red(0) + A * Red(1)), Byte)
-                    tB = CType(((1 - A) * Red(2) + A * Red(3)), Byte)
-                    tR = CType(((1 - B1) * tR + B1 * tB), Byte)
+                    tGreen = CType(((1 - A) * GreenArr(0) + A * GreenArr(1)), Byte)
+                    tLower = CType(((1 - A) * GreenArr(2) + A * GreenArr(3)), Byte)
+                    tGreen = CType(((1 - B1) * tGreen + B1 * tLower), Byte)
 
-                    tG = CType(((1 - A) * Green(0) + A * Green(1)), Byte)
-                    tB = CType(((1 - A) * Green(2) + A * Green(3)), Byte)
-                    tG = CType(((1 - B1) * tG + B1 * tB), Byte)
+                    tRed = CType(((1 - A) * RedArr(0) + A * RedArr(1)), Byte)
+                    tLower = CType(((1 - A) * RedArr(2) + A * RedArr(3)), Byte)
+                    tRed = CType(((1 - B1) * tRed + B1 * tLower), Byte)
 
-                    ' tB serves as scratch for the lower row in the three blocks above, so this
-                    ' block must remain last.
-                    tB = CType(((1 - A) * BlueArr(0) + A * BlueArr(1)), Byte)
-                    g = CType(((1 - A) * BlueArr(2) + A * BlueArr(3)), Byte)
-                    blue = CType(((1 - B1) * tB + B1 * g), Byte)
+                    tAlpha = CType(((1 - A) * AlphaArr(0) + A * AlphaArr(1)), Byte)
+                    tLower = CType(((1 - A) * AlphaArr(2) + A * AlphaArr(3)), Byte)
+                    tAlpha = CType(((1 - B1) * tAlpha + B1 * tLower), Byte)
 
                     p = Y2 * Str + X2 * 4
-                    bc(p) = tNim
-                    bc(p + 1) = tR
-                    bc(p + 2) = tG
-                    bc(p + 3) = blue
+                    bc(p) = tBlue
+                    bc(p + 1) = tGreen
+                    bc(p + 2) = tRed
+                    bc(p + 3) = tAlpha
                 Next
             Next
             bmSrc.UnlockBits(bmData)
