@@ -24,7 +24,7 @@ Public Class FilterContrast
                 ' Byte 3 of each pixel is alpha, which keeps its value.
                 If i Mod 4 = 3 Then Continue For
 
-                Temp = (CDbl(Ergebnis(i))) / 255
+                Temp = Ergebnis(i) / 255
                 Temp -= 0.5
                 Temp *= Contrast
                 Temp += 0.5
@@ -47,8 +47,7 @@ Public Class FilterContrast
             Runtime.InteropServices.Marshal.Copy(Ergebnis, 0, Iptr, Ergebnis.Length)
 
             InstFilter.UnlockBits(ResultData)
-            InstImage = InstFilter
         End With
-        Return InstImage
+        Return InstFilter
     End Function
 End Class

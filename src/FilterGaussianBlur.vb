@@ -9,7 +9,7 @@ Public Class FilterGaussianBlur
         Dim b As New Bitmap(InstImage)
 
         If radius < 1 Then Throw New ArgumentOutOfRangeException("radius", "The radius must be greater than or equal to 1")
-        ' generate the Gaussian kernal
+        ' generate the Gaussian kernel
         Dim size As Integer = radius * 2 + 1
         ' The weights are row 2*radius of Pascal's triangle, so radius 2 gives 1,4,6,4,1. Each
         ' step multiplies by (size - i) / i, and the result is a whole number.
@@ -17,7 +17,7 @@ Public Class FilterGaussianBlur
         weights(0) = 1
         For i As Integer = 1 To weights.Length - 1
             'from Pascal's Triangle
-            weights(i) = CInt(weights(i - 1) * ((radius * 2 + 1 - i) / i))
+            weights(i) = CInt(weights(i - 1) * ((size - i) / i))
         Next
 
         ' Rows in 32bpp need no padding, so the locked data is one block of Width*Height Integers,
@@ -118,7 +118,7 @@ Public Class FilterGaussianBlur
             r = r * a \ 255
             g = g * a \ 255
             b = b * a \ 255
-            pixels(i) = CInt(a << 24) Or CInt(r << 16) Or CInt(g << 8) Or CInt(b)
+            pixels(i) = a << 24 Or r << 16 Or g << 8 Or b
         Next
     End Sub
 
@@ -137,7 +137,7 @@ Public Class FilterGaussianBlur
                 r = (r * 255) \ a
                 g = (g * 255) \ a
                 b = (b * 255) \ a
-                pixels(i) = (CInt(((CInt(CInt(a) << 24)) Or (CInt(CInt(r) << 16))) Or (CInt(CInt(g) << 8))) Or (CInt(CInt(b))))
+                pixels(i) = a << 24 Or r << 16 Or g << 8 Or b
             End If
         Next i
     End Sub

@@ -2,15 +2,12 @@ Public Class FilterResizePercent
 
 
     Public Function Process(InstImage As Image, PercentResize As Integer) As Image
-        Dim fPerCent As Single = CSng(PercentResize / 100.0F)
+        Dim fPerCent As Single = PercentResize / 100.0F
         Dim wid As Integer, hgt As Integer
         wid = InstImage.Width
         hgt = InstImage.Height
         Dim wid2 As Integer
         Dim hgt2 As Integer
-        Dim x As Integer = 0
-        Dim y As Integer = 0
-        Dim X2 As Integer = 0, Y2 As Integer = 0
         ' Sizes are truncated, so 50% of 641 gives 320. A size of 0 makes the Bitmap constructor
         ' throw.
         wid2 = CInt(Math.Truncate(wid * fPerCent))
@@ -23,7 +20,7 @@ Public Class FilterResizePercent
         Dim G2 As Graphics = Graphics.FromImage(newBM)
         G2.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
 
-        G2.DrawImage(InstImage, New Rectangle(X2, Y2, wid2, hgt2), New Rectangle(x, y, wid, hgt), GraphicsUnit.Pixel)
+        G2.DrawImage(InstImage, New Rectangle(0, 0, wid2, hgt2), New Rectangle(0, 0, wid, hgt), GraphicsUnit.Pixel)
         G2.Dispose()
         Return newBM
     End Function
