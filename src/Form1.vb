@@ -79,8 +79,8 @@ Public Class Form1
         Dim DialogResult As DialogResult = OpenFileDialogAdd.ShowDialog()
         If DialogResult = Windows.Forms.DialogResult.OK Then
             Dim StringArray As String() = OpenFileDialogAdd.FileNames
-            For Each Sting As String In StringArray
-                ListOfFiles.Add(Sting)
+            For Each FileName As String In StringArray
+                ListOfFiles.Add(FileName)
             Next
             UpdateImageView()
         End If
@@ -89,7 +89,7 @@ Public Class Form1
         If ListView1.SelectedIndices.Count > 0 Then
             For Each Item In ListView1.SelectedItems
                 For Each File In ListOfFiles
-                    If My.Computer.FileSystem.GetName(File) = Item.imagekey Then
+                    If My.Computer.FileSystem.GetName(File) = Item.ImageKey Then
                         ' Exit For is required because removing from ListOfFiles while enumerating
                         ' it would throw on the next step. Matching is by file name alone, so the
                         ' first entry with that name is the one removed.
@@ -101,7 +101,7 @@ Public Class Form1
         End If
         UpdateImageView()
     End Sub
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxSizeListView.SelectedIndexChanged
+    Private Sub ComboBoxSizeListView_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxSizeListView.SelectedIndexChanged
         Select Case ComboBoxSizeListView.SelectedIndex
             Case 0
                 ListView1.LargeImageList.ImageSize = New Size(16, 16)
@@ -173,7 +173,7 @@ Public Class Form1
             b += 1
             ' Progress is reported before the file is processed. For example, the third of four
             ' files reports 75, so the bar shows 100 while the last file is still being converted.
-            BackgroundWorker1.ReportProgress(CInt(CDbl(b) / CDbl(ListOfFiles.Count) * 100))
+            BackgroundWorker1.ReportProgress(CInt(b / ListOfFiles.Count * 100))
 
             Dim TempFile As Image = Image.FromFile(File)
             ' Kept so that the source file is released once the picture has been saved.
@@ -271,7 +271,7 @@ Public Class Form1
         ResizePercent = TrackBarResizeProcents.Value
     End Sub
     Private Sub TextBoxResizeProcents_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxResizeProcents.TextChanged
-        If IsNumeric(TextBoxResizeProcents.Text) And IsNumeric(TextBoxResizeProcents.Text) Then
+        If IsNumeric(TextBoxResizeProcents.Text) Then
             ' The accepted range of 5 to 300 matches the slider's Minimum and Maximum. Anything
             ' outside it, or anything non-numeric, resets both to 100.
             If CDbl(TextBoxResizeProcents.Text) > 300 Or CDbl(TextBoxResizeProcents.Text) < 5 Then
@@ -300,13 +300,13 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub TextBoxResizePixelsMaxWidth_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxResizePixelsWidth.TextChanged
+    Private Sub TextBoxResizePixelsWidth_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxResizePixelsWidth.TextChanged
         If IsNumeric(TextBoxResizePixelsWidth.Text) Then
             ResizeWidth = CInt(TextBoxResizePixelsWidth.Text)
         End If
 
     End Sub
-    Private Sub TextBoxResizePixelsMaxHeight_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxResizePixelsHeight.TextChanged
+    Private Sub TextBoxResizePixelsHeight_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxResizePixelsHeight.TextChanged
         If IsNumeric(TextBoxResizePixelsHeight.Text) Then
             ResizeHeight = CInt(TextBoxResizePixelsHeight.Text)
         End If
